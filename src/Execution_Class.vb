@@ -149,7 +149,7 @@ Public Class Execution_Class
             LBoxW.Items.Add(LCase(Val))
         Next
         If LBoxW.Items.Contains(LCase(Name)) Then
-            Result = swDoc.DeleteCustomProperty(swPropName)
+            Result = swDoc.DeleteCustomProperty(Name)
             WriteLog("       Deleting Custom Property " & Name & " Completed=" & Result)
         Else
             Result = True
