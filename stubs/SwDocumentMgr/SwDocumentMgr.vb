@@ -77,6 +77,8 @@ Namespace SolidWorks.Interop.swdocumentmgr
         End Class
 
         Private ReadOnly Properties As New List(Of CustomProperty)
+        ' A file names a type without this prefix of the enum's names: Text, Date, Number, YesOrNo.
+        Private Const TypePrefix As String = "swDmCustomInfo"
 
         Private Function Find(FieldName As String) As CustomProperty
             Return Properties.Find(Function(p) String.Equals(p.Name, FieldName, StringComparison.OrdinalIgnoreCase))
@@ -123,12 +125,12 @@ Namespace SolidWorks.Interop.swdocumentmgr
         End Function
 
         Friend Sub ReadPropertyLine(Fields As String())
-            Properties.Add(New CustomProperty With {.Name = Fields(1), .Type = [Enum].Parse(GetType(SwDmCustomInfoType), "swDmCustomInfo" & Fields(2)), .Value = Fields(3)})
+            Properties.Add(New CustomProperty With {.Name = Fields(1), .Type = [Enum].Parse(GetType(SwDmCustomInfoType), TypePrefix & Fields(2)), .Value = Fields(3)})
         End Sub
 
         Friend Sub WritePropertyLines(Lines As List(Of String))
             For Each Prop As CustomProperty In Properties
-                Lines.Add(String.Join(vbTab, "Property", Prop.Name, Prop.Type.ToString().Substring("swDmCustomInfo".Length), Prop.Value))
+                Lines.Add(String.Join(vbTab, "Property", Prop.Name, Prop.Type.ToString().Substring(TypePrefix.Length), Prop.Value))
             Next
         End Sub
     End Class
