@@ -56,11 +56,9 @@ Partial Public Class ApplicationMainForm
         MyDialog.ShowNewFolderButton = True
         MyDialog.Description = "Select the desired folder."
         MyDialog.RootFolder = System.Environment.SpecialFolder.MyComputer
-        ' The dialog result is not checked. Cancel still copies SelectedPath, initially the
-        ' current directory, into the folder box.
+        ' Only OK copies SelectedPath, initially the current directory, into the folder box.
         MyDialog.SelectedPath = My.Computer.FileSystem.CurrentDirectory
-        MyDialog.ShowDialog()
-        Me.TxtFolderSource.Text = MyDialog.SelectedPath
+        If MyDialog.ShowDialog() = DialogResult.OK Then Me.TxtFolderSource.Text = MyDialog.SelectedPath
     End Sub
 
     Private Sub ButtonCancel_Click(ByVal sender As System.Object, ByVal e As EventArgs) Handles CmdCancel.Click
@@ -187,7 +185,7 @@ Partial Public Class ApplicationMainForm
         Dim ColFiles As Collection = New Collection
 
         'Delete the log if exists
-        If Me.TxtFolderSource.Text.EndsWith("\") = True Then _
+        If Me.TxtFolderSource.Text.EndsWith("\") = True And Me.TxtFolderSource.Text.EndsWith(":\") = False Then _
             Me.TxtFolderSource.Text = Me.TxtFolderSource.Text.Substring(0, Me.TxtFolderSource.Text.Length - 1)
         Try
             ' Kill raises when there is no previous log. The error is ignored so each run
@@ -294,7 +292,7 @@ Partial Public Class ApplicationMainForm
 
                 logstatus = "   " & sucessTasks.Count & "/" & tasks.Items.Count * ColFiles.Count & " task(s) succeeded."
                 Logfile(logstatus)
-                For i As Short = 1 To sucessTasks.Count
+                For i As Integer = 1 To sucessTasks.Count
                     logstatus = "      " & sucessTasks(i)
                     Logfile(logstatus)
                 Next
@@ -304,7 +302,7 @@ Partial Public Class ApplicationMainForm
                 logstatus = "   " & failedTasks.Count & "/" & tasks.Items.Count * ColFiles.Count & " task(s) failed."
                 Logfile(logstatus)
 
-                For i As Short = 1 To failedTasks.Count
+                For i As Integer = 1 To failedTasks.Count
                     logstatus = "      " & failedTasks(i)
                     Logfile(logstatus)
                 Next
@@ -355,7 +353,7 @@ Partial Public Class ApplicationMainForm
             subitem.SubItems.Add("")
         End If
 
-        If ChkCopyAllCfgSpecCustProp.Checked = True Then
+        If ChkCopyAllCfgSpecCustProp.Checked = True And ChkCopyAllCfgSpecCustProp.Enabled = True Then
             Dim subitem As ListViewItem
             subitem = tasks.Items.Add(8)
             subitem.SubItems.Add("")

@@ -57,9 +57,10 @@ Public Class Execution_Class
         swPropName = PropName
         swPropValue = PropValue
         swPropType = PropType
-        ' Any open result other than None stops here without saving or closing. SaveAndCloseDoc is
-        ' only reached with an opened swDoc.
+        ' Any open result other than None stops here without saving; a document that was returned
+        ' anyway is closed. SaveAndCloseDoc is only reached with an opened swDoc.
         If GetDocument() <> SwDmDocumentOpenError.swDmDocumentOpenErrorNone Then
+            If swDoc IsNot Nothing Then swDoc.CloseDoc()
             Return False
         End If
         Select Case Cmd
@@ -78,8 +79,7 @@ Public Class Execution_Class
             Case EnumCommand.CreateOrUpdateConfigSpecificCustomProperty
                 If GetFileType() <> SwDmDocumentType.swDmDocumentDrawing Then Result = CreateOrUpdateSpecificCustomProperty() Else Result = True
             Case EnumCommand.RenameCustomProperty
-                ' The file-level rename is also skipped for drawings and reported as success.
-                If GetFileType() <> SwDmDocumentType.swDmDocumentDrawing Then Result = RenameCustomProperty() Else Result = True
+                Result = RenameCustomProperty()
             Case EnumCommand.RenameConfigSpecificCustomProperty
                 If GetFileType() <> SwDmDocumentType.swDmDocumentDrawing Then Result = RenameConfigSpecificCustomProperty() Else Result = True
             Case EnumCommand.CopyAllCustomProperty
@@ -88,7 +88,7 @@ Public Class Execution_Class
                 Result = False
         End Select
         ' Save and close run whatever the command returned, so any changes made before a failure
-        ' are still saved. SaveAndCloseDoc returns False only on a read-only save error.
+        ' are still saved. SaveAndCloseDoc returns False on any save error.
         If SaveAndCloseDoc() And Result Then Return True Else Return False
     End Function
     Private Function GetDocument() As SwDmDocumentOpenError
@@ -126,8 +126,8 @@ Public Class Execution_Class
 
     Private Function SaveAndCloseDoc() As Boolean
         On Error Resume Next
-        ' Any save result except ReadOnly counts as success. The document is closed on both paths.
-        If swDoc.Save() <> SwDmDocumentSaveError.swDmDocumentSaveErrorReadOnly Then
+        ' Only a save without error counts as success. The document is closed on both paths.
+        If swDoc.Save() = SwDmDocumentSaveError.swDmDocumentSaveErrorNone Then
             swDoc.CloseDoc()
             Return True
         Else
@@ -332,7 +332,7 @@ Public Class Execution_Class
 
     ''' <summary>
     ''' This has no On Error Resume Next, unlike the other commands, so a Document Manager exception
-    ''' reaches the caller. Name and NewName are expanded without a configuration name, and Result
+    ''' reaches the caller. Name and NewName are expanded for each configuration, and Result
     ''' holds the outcome of the last configuration that had the property.
     ''' </summary>
     Private Function RenameConfigSpecificCustomProperty() As Boolean
@@ -343,10 +343,9 @@ Public Class Execution_Class
         Dim Name As String
         Dim NewName As String
 
-        Name = updateStringWithSpecialFields(swPropName, swDoc, Nothing)
-        NewName = updateStringWithSpecialFields(swPropValue, swDoc, Nothing)
-
         For Each swVar As String In swDoc.ConfigurationManager.GetConfigurationNames
+            Name = updateStringWithSpecialFields(swPropName, swDoc, swVar)
+            NewName = updateStringWithSpecialFields(swPropValue, swDoc, swVar)
             Dim swConf As SwDMConfiguration10 = swDoc.ConfigurationManager.GetConfigurationByName(swVar)
             Dim swCpropNames As String() = swConf.GetCustomPropertyNames()
             If IsNothing(swCpropNames) = False Then
@@ -440,7 +439,7 @@ Public Class Execution_Class
         Dim Deleted = DeleteALLConfigSpecificCustomProperties()
         swPropCountVal = swDoc.GetCustomPropertyCount
         swConfCountVal = swDoc.ConfigurationManager.GetConfigurationCount
-        Dim Result As Boolean = False
+        Dim Result As Boolean = Deleted
         swConfMgr = swDoc.ConfigurationManager
         For Each Cf_Name As String In swConfMgr.GetConfigurationNames
             swConf = swConfMgr.GetConfigurationByName(Cf_Name)
@@ -452,10 +451,9 @@ Public Class Execution_Class
             If IsNothing(swCustomPropertiesValue) Then Exit Function
             For Each swCPName As Object In swCustomPropertiesValue
                 swCustPropValue = swDoc.GetCustomProperty(swCPName, swPropValOrig)
-                swConf.AddCustomProperty(swCPName, swPropValOrig, swCustPropValue)
+                If Not swConf.AddCustomProperty(swCPName, swPropValOrig, swCustPropValue) Then Result = False
             Next
         Next
-        Result = True
         Return Result
     End Function
 

@@ -125,6 +125,9 @@ Public Class ExecutionTests
             Assert.True(Run(Cmd, Drawing, "Finish", TextType, "Chrome"))
         Next
         Assert.Equal(Before, Lines(Drawing))
+        ' File-level commands work on drawings too.
+        Assert.True(Run(Command.RenameCustomProperty, Drawing, "Finish", TextType, "Coat"))
+        Assert.Equal("Property|Coat|Text|Paint", Lines(Drawing)(0))
         Assert.True(Run(Command.DeleteAllCustomProperties, Drawing))
         Assert.Equal({"Configuration|Sheet1", "Property|Finish|Text|Paint"}, Lines(Drawing))
     End Sub
@@ -137,9 +140,13 @@ Public Class ExecutionTests
     End Sub
 
     <Fact>
-    Public Sub UnopenedOrReadOnlyDocumentFailsTheTask()
+    Public Sub UnopenedOrUnsavedDocumentFailsTheTask()
         Assert.False(Run(Command.CreateOrUpdateCustomProperty, Path.Combine(Folder, "missing.sldprt"), "A", TextType, "1"))
         Dim Before As String() = Lines(Part)
+        ' A document held open elsewhere cannot be written.
+        Using Holder As New FileStream(Part, FileMode.Open, FileAccess.Read, FileShare.Read)
+            Assert.False(Run(Command.DeleteCustomProperty, Part, "Mass"))
+        End Using
         File.SetAttributes(Part, FileAttributes.ReadOnly)
         Assert.False(Run(Command.DeleteCustomProperty, Part, "Mass"))
         Assert.Equal(Before, Lines(Part))

@@ -152,6 +152,33 @@ Public Class MainFormTests
         Assert.Equal((Folder & "\Custom Properties log.LOG").Replace("\", ""), File.ReadAllText(Record).Replace("\", "").TrimEnd())
     End Sub
 
+    ''' <summary>Presses Browse, then the folder picker's button with the given text.</summary>
+    Private Sub BrowseAndPress(ButtonText As String)
+        Dim Timer As New Timer With {.Interval = 500}
+        AddHandler Timer.Tick, Sub()
+                                   Timer.Stop()
+                                   Dim Controls As New Stack(Of Control)(Application.OpenForms.Cast(Of Control).Where(Function(Open) Open.Visible))
+                                   While Controls.Count > 0
+                                       Dim Control As Control = Controls.Pop()
+                                       If TypeOf Control Is Button AndAlso Control.Text = ButtonText Then CType(Control, Button).PerformClick() : Exit While
+                                       For Each Child As Control In Control.Controls
+                                           Controls.Push(Child)
+                                       Next
+                                   End While
+                               End Sub
+        Timer.Start()
+        Raise(Form.CmdBrowse, "OnClick", EventArgs.Empty)
+    End Sub
+
+    <Fact>
+    Public Sub BrowseFillsTheFolderBoxUnlessCancelled()
+        Form.TxtFolderSource.Text = Folder
+        BrowseAndPress("Cancel")
+        Assert.Equal(Folder, Form.TxtFolderSource.Text)
+        BrowseAndPress("OK")
+        Assert.Equal(Directory.GetCurrentDirectory(), Form.TxtFolderSource.Text)
+    End Sub
+
     <Fact>
     Public Sub CancelClosesTheForm()
         Raise(Form.CmdCancel, "OnClick", EventArgs.Empty)

@@ -37,6 +37,7 @@ Namespace SolidWorks.Interop.swdocumentmgr
 
     Public Enum SwDmDocumentSaveError
         swDmDocumentSaveErrorNone
+        swDmDocumentSaveErrorFail
         swDmDocumentSaveErrorReadOnly
     End Enum
 
@@ -222,7 +223,10 @@ Namespace SolidWorks.Interop.swdocumentmgr
             End Get
         End Property
 
-        ''' <summary>Writes the document back to its file; a read-only file is left as it is.</summary>
+        ''' <summary>
+        ''' Writes the document back to its file; a read-only file is left as it is, and one that
+        ''' cannot be written, e.g. because it is in use, gives the Fail error.
+        ''' </summary>
         Public Function Save() As SwDmDocumentSaveError
             If New FileInfo(Path).IsReadOnly Then Return SwDmDocumentSaveError.swDmDocumentSaveErrorReadOnly
             Dim Lines As New List(Of String)
@@ -234,7 +238,15 @@ Namespace SolidWorks.Interop.swdocumentmgr
                 Lines.Add("Configuration" & vbTab & Conf.Name)
                 Conf.WritePropertyLines(Lines)
             Next
-            File.WriteAllLines(Path, Lines)
+            Try
+                ' Opened without truncating: Mono truncates a file that is in use before it refuses it.
+                Using Stream As FileStream = File.OpenWrite(Path), Writer As New StreamWriter(Stream)
+                    Stream.SetLength(0)
+                    Lines.ForEach(AddressOf Writer.WriteLine)
+                End Using
+            Catch ex As IOException
+                Return SwDmDocumentSaveError.swDmDocumentSaveErrorFail
+            End Try
             Return SwDmDocumentSaveError.swDmDocumentSaveErrorNone
         End Function
 
