@@ -80,18 +80,14 @@ Partial Public Class ApplicationMainForm
         ReadyToStart()
     End Sub
 
-    ''' <summary>
-    ''' Despite the name, this runs on every cell value change in the Custom grid.
-    ''' </summary>
-    Private Sub DataGridView1_CellContentClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DtaCorrespTable.CellValueChanged
+    Private Sub DtaCorrespTable_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DtaCorrespTable.CellValueChanged
         ReadyToStart()
     End Sub
 
     ''' <summary>
-    ''' Despite the name, this runs on CellEndEdit. Column 0 is the action, 2 the type and 3 the
-    ''' value.
+    ''' Column 0 is the action, 2 the type and 3 the value.
     ''' </summary>
-    Private Sub DtaCorrespTable_CellContentClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DtaCorrespTable.CellEndEdit
+    Private Sub DtaCorrespTable_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DtaCorrespTable.CellEndEdit
         For Each Row As DataGridViewRow In DtaCorrespTable.Rows
             If DtaCorrespTable.Item(0, Row.Index).Value = "Delete" Then
                 ' Delete rows ignore type and value, so those cells are greyed and made
@@ -118,7 +114,7 @@ Partial Public Class ApplicationMainForm
         DtaCorrespTable.Refresh()
     End Sub
 
-    Private Sub DtaCorrespTable2_CellContentClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DtaCorrespTable2.CellEndEdit
+    Private Sub DtaCorrespTable2_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DtaCorrespTable2.CellEndEdit
         For Each Row As DataGridViewRow In DtaCorrespTable2.Rows
             If DtaCorrespTable2.Item(0, Row.Index).Value = "Delete" Then
                 ' Same greying rule as the Custom grid, applied to the Configuration Specific
@@ -163,11 +159,11 @@ Partial Public Class ApplicationMainForm
         ReadyToStart()
     End Sub
 
-    Private Sub DtaCorrespTable_RowsRemoved(ByVal sender As Object, ByVal e As DataGridViewRowEventArgs) Handles DtaCorrespTable.UserDeletedRow, DtaCorrespTable.UserDeletedRow, DtaCorrespTable.UserDeletedRow
+    Private Sub DtaCorrespTable_UserDeletedRow(ByVal sender As Object, ByVal e As DataGridViewRowEventArgs) Handles DtaCorrespTable.UserDeletedRow
         ReadyToStart()
     End Sub
 
-    Private Sub DtaCorrespTable2_RowsRemoved(ByVal sender As Object, ByVal e As DataGridViewRowEventArgs) Handles DtaCorrespTable2.UserDeletedRow, DtaCorrespTable2.UserDeletedRow, DtaCorrespTable2.UserDeletedRow
+    Private Sub DtaCorrespTable2_UserDeletedRow(ByVal sender As Object, ByVal e As DataGridViewRowEventArgs) Handles DtaCorrespTable2.UserDeletedRow
         ReadyToStart()
     End Sub
 
