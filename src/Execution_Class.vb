@@ -14,7 +14,6 @@ Public Class Execution_Class
     Private Classfac As SwDMClassFactory
     Private swDocMgr As SwDMApplication
     Private swDoc As SwDMDocument13
-    Private swDocType As Long
 
     Enum EnumCommand
         DeleteCustomProperty
@@ -239,9 +238,8 @@ Public Class Execution_Class
             WriteLog("       Getting Configuration " & Cf_Name)
             swConf = swConfMgr.GetConfigurationByName(Cf_Name)
             NumberCustomProp += swConf.GetCustomPropertyCount
-            If swConf.GetCustomPropertyNames Is Nothing = False Then
+            If swConf.GetCustomPropertyNames IsNot Nothing Then
                 For Each Property_Name As String In swConf.GetCustomPropertyNames()
-                    swConf.GetCustomPropertyNames()
                     If swConf.DeleteCustomProperty(Property_Name) = True Then
                         WriteLog("           Deleting  " & Property_Name & " succeeds")
                         DeletedProp += 1
@@ -265,7 +263,7 @@ Public Class Execution_Class
         On Error Resume Next
         Dim swCustPropValOrig As SwDmCustomInfoType
         Dim LBoxW As New ListBox
-        Dim Deleted As Boolean
+        Dim Added As Boolean
         Dim Name As String
         Dim SpecVal As String
         Dim Val As String
@@ -290,8 +288,8 @@ Public Class Execution_Class
             End If
         Else
             'Property absent
-            Deleted = swDoc.AddCustomProperty(Name, swPropType, SpecVal)
-            WriteLog("       Creating Custom Property " & Name & " with value " & SpecVal & " Result= " & Deleted)
+            Added = swDoc.AddCustomProperty(Name, swPropType, SpecVal)
+            WriteLog("       Creating Custom Property " & Name & " with value " & SpecVal & " Result= " & Added)
         End If
 
         For Each Val In swDoc.GetCustomPropertyNames()
@@ -308,7 +306,6 @@ Public Class Execution_Class
     Private Function RenameCustomProperty() As Boolean
         On Error Resume Next
         Dim Result As Boolean = False
-        Dim LBox As New ListBox
 
         Dim swCPVal As String = Nothing
         Dim swCPType As SwDmCustomInfoType
@@ -349,7 +346,6 @@ Public Class Execution_Class
             Dim swConf As SwDMConfiguration10 = swDoc.ConfigurationManager.GetConfigurationByName(swVar)
             Dim swCpropNames As String() = swConf.GetCustomPropertyNames()
             If IsNothing(swCpropNames) = False Then
-                Dim all_props As New ArrayList(swCpropNames)
                 Dim IsVariableIncluded As Boolean = False
                 For Each Val As Object In swCpropNames
                     If LCase(Val) = LCase(Name) Then
@@ -392,7 +388,7 @@ Public Class Execution_Class
             For Each Val As String In swConf.GetCustomPropertyNames()
                 LBoxW.Items.Add(LCase(Val))
             Next
-            Dim Resulty As Boolean
+            Dim Added As Boolean
 
             If LBoxW.Items.Contains(LCase(Name)) Then
                 'Property Present
@@ -407,8 +403,8 @@ Public Class Execution_Class
                 End If
             Else
                 'Property absent
-                Resulty = swConf.AddCustomProperty(Name, swPropType, SpecVal)
-                WriteLog("       Creating Custom Property " & Name & " with value " & SpecVal & " in " & swConf.Name & " Result= " & Resulty)
+                Added = swConf.AddCustomProperty(Name, swPropType, SpecVal)
+                WriteLog("       Creating Custom Property " & Name & " with value " & SpecVal & " in " & swConf.Name & " Result= " & Added)
             End If
             For Each Val As String In swConf.GetCustomPropertyNames()
                 LBoxW.Items.Add(LCase(Val))
@@ -429,22 +425,16 @@ Public Class Execution_Class
         On Error Resume Next
         Dim swPropValOrig As Integer
         Dim swCustomPropertiesValue As Object
-        Dim swPropCountVal As Short = 0
-        Dim swConfCountVal As Short = 0
         Dim swConfMgr As SwDMConfigurationMgr
         Dim swConf As SwDMConfiguration10
         Dim swCustPropValue As String
-        Dim LBoxW As ListBox
 
         Dim Deleted = DeleteALLConfigSpecificCustomProperties()
-        swPropCountVal = swDoc.GetCustomPropertyCount
-        swConfCountVal = swDoc.ConfigurationManager.GetConfigurationCount
         Dim Result As Boolean = Deleted
         swConfMgr = swDoc.ConfigurationManager
         For Each Cf_Name As String In swConfMgr.GetConfigurationNames
             swConf = swConfMgr.GetConfigurationByName(Cf_Name)
             'Copia di tutti le proprietà personalizzate
-            LBoxW = New ListBox
             swCustomPropertiesValue = swDoc.GetCustomPropertyNames()
             ' With no file-level properties the function returns its default False, after the
             ' configurations were already cleared.
