@@ -176,7 +176,7 @@ Partial Public Class ApplicationMainForm
     Private Sub CmdRun_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CmdRun.Click
 
 
-        Dim sucessTasks = New Collection
+        Dim successTasks = New Collection
         Dim failedTasks = New Collection
         Dim ColFiles As Collection = New Collection
 
@@ -244,11 +244,9 @@ Partial Public Class ApplicationMainForm
 
                     'Run the tasks
                     For Each Item As ListViewItem In tasks.Items
-                        ' Each task is stored as text in a ListView row and converted back
-                        ' here without an explicit cast. The command codes written in GetTasks
-                        ' (0 to 8) must therefore match the values of
-                        ' Execution_Class.EnumCommand, and the type text must convert back to
-                        ' SwDmCustomInfoType.
+                        ' Each task is stored as text in a ListView row, the command and the
+                        ' type as their numbers, and converted back here without an explicit
+                        ' cast.
                         Dim MyCommand As Execution_Class.EnumCommand = Item.SubItems(0).Text
                         Dim Val As String = Item.SubItems(1).Text
                         ' The type comes from SetType in GetTasks. Rows with no type chosen
@@ -261,7 +259,7 @@ Partial Public Class ApplicationMainForm
                         If Execution.RunTheJobForFile(MyCommand, FileName, Val, [Type], Config) = False Then
                             failedTasks.Add("task " & MyCommand & " on " & FileName)
                         Else
-                            sucessTasks.Add("task " & MyCommand & " on " & FileName)
+                            successTasks.Add("task " & MyCommand & " on " & FileName)
                         End If
                     Next
 
@@ -286,10 +284,10 @@ Partial Public Class ApplicationMainForm
                 logstatus = " "
                 Logfile(logstatus)
 
-                logstatus = "   " & sucessTasks.Count & "/" & tasks.Items.Count * ColFiles.Count & " task(s) succeeded."
+                logstatus = "   " & successTasks.Count & "/" & tasks.Items.Count * ColFiles.Count & " task(s) succeeded."
                 Logfile(logstatus)
-                For i As Integer = 1 To sucessTasks.Count
-                    logstatus = "      " & sucessTasks(i)
+                For i As Integer = 1 To successTasks.Count
+                    logstatus = "      " & successTasks(i)
                     Logfile(logstatus)
                 Next
 
@@ -313,7 +311,7 @@ Partial Public Class ApplicationMainForm
                 TxtMessage.Text = "Task completed"
 
                 MsgBox("Task(s) completed." & ColFiles.Count & " document(s) processed." & vbCrLf & vbCrLf &
-                        sucessTasks.Count & "/" & tasks.Items.Count * ColFiles.Count & " task(s) suceeded" & vbCrLf &
+                        successTasks.Count & "/" & tasks.Items.Count * ColFiles.Count & " task(s) suceeded" & vbCrLf &
                       failedTasks.Count & "/" & tasks.Items.Count * ColFiles.Count & " task(s) failed" & vbCrLf & vbCrLf &
                       "Check log file for further details.", vbInformation, "Summary")
 
@@ -330,9 +328,9 @@ Partial Public Class ApplicationMainForm
             Dim subitem As ListViewItem
             ' Tasks run in the order they are added: delete all custom, delete all
             ' configuration specific, copy to configurations, then the Custom grid rows, then
-            ' the Configuration Specific grid rows. The number passed to Add becomes the
-            ' command code read back in CmdRun_Click.
-            subitem = tasks.Items.Add(2)
+            ' the Configuration Specific grid rows. The command passed to Add is stored as its
+            ' number, which CmdRun_Click reads back.
+            subitem = tasks.Items.Add(Execution_Class.EnumCommand.DeleteAllCustomProperties)
             subitem.SubItems.Add("")
             subitem.SubItems.Add(SetType(""))
             subitem.SubItems.Add("")
@@ -343,7 +341,7 @@ Partial Public Class ApplicationMainForm
         End If
         If ChkDeleteAllCfgSpecCustProp.Checked = True Then
             Dim subitem As ListViewItem
-            subitem = tasks.Items.Add(3)
+            subitem = tasks.Items.Add(Execution_Class.EnumCommand.DeleteAllConfigSpecificCustomProperty)
             subitem.SubItems.Add("")
             subitem.SubItems.Add(SetType(""))
             subitem.SubItems.Add("")
@@ -351,7 +349,7 @@ Partial Public Class ApplicationMainForm
 
         If ChkCopyAllCfgSpecCustProp.Checked = True And ChkCopyAllCfgSpecCustProp.Enabled = True Then
             Dim subitem As ListViewItem
-            subitem = tasks.Items.Add(8)
+            subitem = tasks.Items.Add(Execution_Class.EnumCommand.CopyAllCustomProperty)
             subitem.SubItems.Add("")
             subitem.SubItems.Add(SetType(""))
             subitem.SubItems.Add("")
@@ -362,21 +360,21 @@ Partial Public Class ApplicationMainForm
             If Row.Cells(0).Value = "Create/Update" Then
 
                 Dim subitem As ListViewItem
-                subitem = tasks.Items.Add(4)
+                subitem = tasks.Items.Add(Execution_Class.EnumCommand.CreateOrUpdateCustomProperty)
                 subitem.SubItems.Add(IfIsNull(Row.Cells(1).Value))
                 subitem.SubItems.Add(SetType(Row.Cells(2).Value))
                 subitem.SubItems.Add(IfIsNull(Row.Cells(3).Value))
 
             ElseIf Row.Cells(0).Value = "Delete" Then
                 Dim subitem As ListViewItem
-                subitem = tasks.Items.Add(0)
+                subitem = tasks.Items.Add(Execution_Class.EnumCommand.DeleteCustomProperty)
                 subitem.SubItems.Add(IfIsNull(Row.Cells(1).Value))
                 subitem.SubItems.Add(SetType(""))
                 subitem.SubItems.Add("")
 
             ElseIf Row.Cells(0).Value = "Rename" Then
                 Dim subitem As ListViewItem
-                subitem = tasks.Items.Add(6)
+                subitem = tasks.Items.Add(Execution_Class.EnumCommand.RenameCustomProperty)
                 subitem.SubItems.Add(IfIsNull(Row.Cells(1).Value))
                 subitem.SubItems.Add(SetType(Row.Cells(2).Value))
                 subitem.SubItems.Add(IfIsNull(Row.Cells(3).Value))
@@ -387,21 +385,21 @@ Partial Public Class ApplicationMainForm
         For Each Row As DataGridViewRow In DtaCorrespTable2.Rows
             If Row.Cells(0).Value = "Create/Update" Then
                 Dim subitem As ListViewItem
-                subitem = tasks.Items.Add(5)
+                subitem = tasks.Items.Add(Execution_Class.EnumCommand.CreateOrUpdateConfigSpecificCustomProperty)
                 subitem.SubItems.Add(IfIsNull(Row.Cells(1).Value))
                 subitem.SubItems.Add(SetType(Row.Cells(2).Value))
                 subitem.SubItems.Add(IfIsNull(Row.Cells(3).Value))
 
             ElseIf Row.Cells(0).Value = "Delete" Then
                 Dim subitem As ListViewItem
-                subitem = tasks.Items.Add(1)
+                subitem = tasks.Items.Add(Execution_Class.EnumCommand.DeleteConfigSpecificCustomProperty)
                 subitem.SubItems.Add(IfIsNull(Row.Cells(1).Value))
                 subitem.SubItems.Add(SetType(""))
                 subitem.SubItems.Add("")
 
             ElseIf Row.Cells(0).Value = "Rename" Then
                 Dim subitem As ListViewItem
-                subitem = tasks.Items.Add(7)
+                subitem = tasks.Items.Add(Execution_Class.EnumCommand.RenameConfigSpecificCustomProperty)
                 subitem.SubItems.Add(IfIsNull(Row.Cells(1).Value))
                 subitem.SubItems.Add(SetType(Row.Cells(2).Value))
                 subitem.SubItems.Add(IfIsNull(Row.Cells(3).Value))
@@ -492,14 +490,14 @@ Partial Public Class ApplicationMainForm
         Dim filename As String = Me.TxtFolderSource.Text & "\" & LogName
         ' The file is opened in append mode and closed after each line, so the log on disk is
         ' complete up to the last line even if the run stops.
-        Dim MyObject = New System.IO.StreamWriter(filename, True)
-        MyObject.WriteLine(logstatus)
-        MyObject.Close()
+        Dim LogWriter = New System.IO.StreamWriter(filename, True)
+        LogWriter.WriteLine(logstatus)
+        LogWriter.Close()
 
         'View the refreshed file
-        Dim Myobject2 = New System.IO.StreamReader(filename)
-        Me.TxtLog.Text = Myobject2.ReadToEnd
-        Myobject2.Close()
+        Dim LogReader = New System.IO.StreamReader(filename)
+        Me.TxtLog.Text = LogReader.ReadToEnd
+        LogReader.Close()
     End Sub
 
     Private Function GetFileToProcess() As Collection
